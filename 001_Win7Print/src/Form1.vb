@@ -1,5 +1,5 @@
 Public Class Form1
-    Public Declare Function GetTickCount Lib "Kernel32" () As Long
+    Public Declare Function GetTickCount Lib "Kernel32" () As UInteger
     Private Declare Function FindWindow Lib "User32.dll" Alias "FindWindowA" (ByVal Classname As String, ByVal WindowName As String) As Integer
     Public Declare Function MoveWindow Lib "user32.dll" (ByVal hWnd As Long, ByVal x As Long, ByVal y As Long, ByVal nWidth As Long, ByVal nHeight As Long, ByVal bRepaint As Long) As Long
 
@@ -18,7 +18,7 @@ Public Class Form1
        ByRef lpType As Long, _
        ByVal lpData As String, _
        ByRef lpcbData As Long) As Long
-    Public Declare Function SetForegroundWindow Lib "user32" (ByVal hWnd As Long) As Long
+    Public Declare Function SetForegroundWindow Lib "user32" (ByVal hWnd As Integer) As Integer
     Public Declare Function RegSetValueExLong Lib "advapi32.dll" _
        Alias "RegSetValueExA" _
        (ByVal Hkey As Long, _
@@ -71,9 +71,9 @@ Public Class Form1
 
         args = System.Environment.GetCommandLineArgs()
 
-        If UBound(args) > 0 Then
-            ' args(0) is the executable path. At least three more arguments are required, or
-            ' args(3) throws. The first and third must convert to Boolean.
+        If UBound(args) > 2 Then
+            ' args(0) is the executable path. At least three more arguments are required. The first
+            ' and third must convert to Boolean.
             mustPrintBGColors = args(1)
             myFilename = args(2)
             OpenMaximized = args(3)
@@ -180,7 +180,7 @@ Public Class Form1
             End If
         End While
         setPrintBGColors("Main", origPrintBGColorsMain)
-        ' If the PageSetup value was read as empty, it is restored from the Main value.
+        ' If the PageSetup value was read as empty or missing, it is restored from the Main value.
         setPrintBGColors("PageSetup", IIf(origPrintBGColorsPageSetup <> "", origPrintBGColorsPageSetup, origPrintBGColorsMain))
         ret = writeRegKey("HKEY_CURRENT_USER\Software\Microsoft\Internet Explorer\PageSetup", "header", oldHeader)
         ret = writeRegKey("HKEY_CURRENT_USER\Software\Microsoft\Internet Explorer\PageSetup", "footer", oldFooter)
@@ -192,11 +192,16 @@ Public Class Form1
         setPrintBGColors("PageSetup", IIf(mustPrintBGColors, "yes", "no"))
     End Sub
     Function OpenRegKey(regPath As String, regValueName As String) As String
-        ' The default "ERROR" is returned when the value is missing.
-        OpenRegKey = Microsoft.Win32.Registry.GetValue(regPath, regValueName, "ERROR")
+        ' Nothing is returned when the value is missing.
+        OpenRegKey = Microsoft.Win32.Registry.GetValue(regPath, regValueName, Nothing)
     End Function
     Function writeRegKey(regPath As String, regValueName As String, NewValue As Object) As String
-        Microsoft.Win32.Registry.SetValue(regPath, regValueName, NewValue)
+        If NewValue Is Nothing Then
+            ' A value that was missing is deleted again, so restoring it leaves it missing.
+            Microsoft.Win32.Registry.CurrentUser.OpenSubKey(Mid(regPath, InStr(regPath, "\") + 1), True).DeleteValue(regValueName, False)
+        Else
+            Microsoft.Win32.Registry.SetValue(regPath, regValueName, NewValue)
+        End If
         ' This always returns "SUCCESS". A failed write throws instead.
         writeRegKey = "SUCCESS"
     End Function
@@ -210,8 +215,7 @@ Public Class Form1
     End Sub
     Function getPrintBGColors(sName As String) As String
         Dim resp As String
-        ' A missing value returns the default "ERROR", which becomes "error". That matches neither
-        ' branch and is returned unchanged.
+        ' A missing value returns Nothing, which matches neither branch and is returned unchanged.
         resp = LCase(OpenRegKey("HKEY_CURRENT_USER\Software\Microsoft\Internet Explorer\" & sName & "", "Print_Background"))
         ' This is a substring match, so any stored text containing "yes" is normalized to "yes".
         If InStr(resp, "yes") Then

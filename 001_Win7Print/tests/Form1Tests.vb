@@ -29,4 +29,19 @@ Public Class Form1Tests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub AHeaderThatWasMissingIsMissingAgainAfterTheRestore()
+        Dim pageSetup = InternetExplorer & "PageSetup"
+        Registry.SetValue(pageSetup, "header", "")
+        Registry.CurrentUser.OpenSubKey("Software\Microsoft\Internet Explorer\PageSetup", True).DeleteValue("header")
+
+        Using form As New Form1()
+            Dim oldHeader As String = form.OpenRegKey(pageSetup, "header")
+            form.writeRegKey(pageSetup, "header", "")
+            form.writeRegKey(pageSetup, "header", oldHeader)
+        End Using
+
+        Assert.Null(Registry.GetValue(pageSetup, "header", Nothing))
+    End Sub
+
 End Class
