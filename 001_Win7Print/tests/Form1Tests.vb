@@ -32,8 +32,7 @@ Public Class Form1Tests
     <Fact>
     Public Sub AHeaderThatWasMissingIsMissingAgainAfterTheRestore()
         Dim pageSetup = InternetExplorer & "PageSetup"
-        Registry.SetValue(pageSetup, "header", "")
-        Registry.CurrentUser.OpenSubKey("Software\Microsoft\Internet Explorer\PageSetup", True).DeleteValue("header")
+        Registry.CurrentUser.CreateSubKey("Software\Microsoft\Internet Explorer\PageSetup").DeleteValue("header", False)
 
         Using form As New Form1()
             Dim oldHeader As String = form.OpenRegKey(pageSetup, "header")
