@@ -115,7 +115,7 @@ Public Class Form1
         ret = writeRegKey("HKEY_CURRENT_USER\Software\Microsoft\Internet Explorer\PageSetup", "header", "")
         ' In the footer, &p is the page number, &P the total page count and &b separates aligned
         ' sections.
-        ret = writeRegKey("HKEY_CURRENT_USER\Software\\Microsoft\Internet Explorer\PageSetup", "footer", "דף &p מתוך &P&bתוכנת תזרים מזומנים")
+        ret = writeRegKey("HKEY_CURRENT_USER\Software\Microsoft\Internet Explorer\PageSetup", "footer", "דף &p מתוך &P&bתוכנת תזרים מזומנים")
         doWait(300)
 
         setBothPrintBGColors()
