@@ -216,7 +216,7 @@ Public Class Form1
     Function getPrintBGColors(sName As String) As String
         Dim resp As String
         ' A missing value returns Nothing, which matches neither branch and is returned unchanged.
-        resp = LCase(OpenRegKey("HKEY_CURRENT_USER\Software\Microsoft\Internet Explorer\" & sName & "", "Print_Background"))
+        resp = LCase(OpenRegKey("HKEY_CURRENT_USER\Software\Microsoft\Internet Explorer\" & sName, "Print_Background"))
         ' This is a substring match, so any stored text containing "yes" is normalized to "yes".
         If InStr(resp, "yes") Then
             getPrintBGColors = "yes"
@@ -227,7 +227,7 @@ Public Class Form1
         End If
     End Function
     Sub setPrintBGColors(sName As String, s As String)
-        writeRegKey("HKEY_CURRENT_USER\Software\Microsoft\Internet Explorer\" & sName & "", "Print_Background", s)
+        writeRegKey("HKEY_CURRENT_USER\Software\Microsoft\Internet Explorer\" & sName, "Print_Background", s)
     End Sub
 
     Private Sub TimerRunProcess_Tick(sender As System.Object, e As System.EventArgs) Handles TimerRunProcess.Tick
