@@ -109,13 +109,12 @@ Public Class Form1
 
         Dim oldHeader As String
         Dim oldFooter As String
-        Dim ret As String
         oldHeader = OpenRegKey("HKEY_CURRENT_USER\Software\Microsoft\Internet Explorer\PageSetup", "header")
         oldFooter = OpenRegKey("HKEY_CURRENT_USER\Software\Microsoft\Internet Explorer\PageSetup", "footer")
-        ret = writeRegKey("HKEY_CURRENT_USER\Software\Microsoft\Internet Explorer\PageSetup", "header", "")
+        writeRegKey("HKEY_CURRENT_USER\Software\Microsoft\Internet Explorer\PageSetup", "header", "")
         ' In the footer, &p is the page number, &P the total page count and &b separates aligned
         ' sections.
-        ret = writeRegKey("HKEY_CURRENT_USER\Software\Microsoft\Internet Explorer\PageSetup", "footer", "דף &p מתוך &P&bתוכנת תזרים מזומנים")
+        writeRegKey("HKEY_CURRENT_USER\Software\Microsoft\Internet Explorer\PageSetup", "footer", "דף &p מתוך &P&bתוכנת תזרים מזומנים")
         doWait(300)
 
         setBothPrintBGColors()
@@ -182,8 +181,8 @@ Public Class Form1
         setPrintBGColors("Main", origPrintBGColorsMain)
         ' If the PageSetup value was read as empty or missing, it is restored from the Main value.
         setPrintBGColors("PageSetup", IIf(origPrintBGColorsPageSetup <> "", origPrintBGColorsPageSetup, origPrintBGColorsMain))
-        ret = writeRegKey("HKEY_CURRENT_USER\Software\Microsoft\Internet Explorer\PageSetup", "header", oldHeader)
-        ret = writeRegKey("HKEY_CURRENT_USER\Software\Microsoft\Internet Explorer\PageSetup", "footer", oldFooter)
+        writeRegKey("HKEY_CURRENT_USER\Software\Microsoft\Internet Explorer\PageSetup", "header", oldHeader)
+        writeRegKey("HKEY_CURRENT_USER\Software\Microsoft\Internet Explorer\PageSetup", "footer", oldFooter)
         End
 
     End Function
